@@ -109,4 +109,13 @@ Public Class Form1Tests
         Raise(list, "OnColumnClick", New ColumnClickEventArgs(1))
         Assert.Equal({"12", "8", "5"}, Cells(list, 1))
     End Sub
+
+    <Fact>
+    Public Sub DoubleClickShowsFileThroughExplorer()
+        MakeFile("a.txt")
+        Dim list As ListView = Scan(root)
+        list.FocusedItem = list.Items(0)
+
+        Raise(list, "OnDoubleClick", EventArgs.Empty)
+    End Sub
 End Class
