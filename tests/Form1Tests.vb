@@ -6,6 +6,7 @@ Public Class Form1Tests
 
     Private ReadOnly form As New PathAnalyzer.Form1
     Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Private ReadOnly rootLongest As Integer = root.Split(Path.DirectorySeparatorChar).Max(Function(p) p.Length)
 
     Public Sub New()
         Directory.CreateDirectory(root)
@@ -58,7 +59,6 @@ Public Class Form1Tests
         MakeFile("a.txt")
         MakeFile(Path.Combine("s", "bcd.txt"))
         MakeFile(Path.Combine(longFolder, "s", "efgh.txt"))
-        Dim rootLongest As Integer = root.Split(Path.DirectorySeparatorChar).Max(Function(p) p.Length)
 
         Dim list As ListView = Scan(root)
 
@@ -72,7 +72,6 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub HighlightRulesAreCountedAndFilterRows()
-        Dim rootLongest As Integer = root.Split(Path.DirectorySeparatorChar).Max(Function(p) p.Length)
         MakeFile("ok.txt")
         MakeFile("a#.txt")
         MakeFile("name-longer-than-ten.txt")
