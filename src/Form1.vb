@@ -381,7 +381,7 @@ Public Class Form1
             End If
 
         Catch ex As Exception
-
+            MsgBox("Exception error, " & ex.Message, MsgBoxStyle.Critical)
         Finally
             If SearchRoot = True Then
                 Me.Cursor = Cursors.Default
