@@ -186,6 +186,10 @@ Public Class Form1
             ' columns, settings and counters are set up once per scan.
             If SearchRoot = True Then
                 Me.Cursor = Cursors.WaitCursor
+                ' Refresh and Browse (and Enter, which clicks Refresh) are off until this scan ends.
+                ' Otherwise the DoEvents calls below would let them start a second scan inside it.
+                Button1.Enabled = False
+                Button2.Enabled = False
                 ' Clear also removes the columns, which is why they are added again below.
                 ListView1.Clear()
                 StatusStrip1.Items.Clear()
@@ -216,7 +220,7 @@ Public Class Form1
                     TextBox1.Enabled = True
                     TextBox1.Focus()
                     My.Computer.Audio.PlaySystemSound(Media.SystemSounds.Exclamation)
-                    ' Exit Sub still runs the Finally block, which restores the cursor.
+                    ' Exit Sub still runs the Finally block, which restores the cursor and buttons.
                     Exit Sub
                 End If
 
@@ -385,6 +389,8 @@ Public Class Form1
         Finally
             If SearchRoot = True Then
                 Me.Cursor = Cursors.Default
+                Button1.Enabled = True
+                Button2.Enabled = True
             End If
             ListView1.EndUpdate()
         End Try

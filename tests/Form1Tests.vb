@@ -59,9 +59,12 @@ Public Class Form1Tests
         MakeFile("a.txt")
         MakeFile(Path.Combine("s", "bcd.txt"))
         MakeFile(Path.Combine(longFolder, "s", "efgh.txt"))
+        ' The scan's own DoEvents handles this Refresh click while the scan runs.
+        form.BeginInvoke(New MethodInvoker(Sub() Ctl(Of Button)("Button2").PerformClick()))
 
         Dim list As ListView = Scan(root)
 
+        Assert.Equal(3, list.Items.Count)
         Dim rows = list.Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.Text)
         Assert.Equal({"a.txt", "5", rootLongest.ToString, (root.Length + 6).ToString, root}, rows("a.txt").SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
         Assert.Equal(rootLongest.ToString, rows("bcd.txt").SubItems(2).Text)
