@@ -497,7 +497,7 @@ Public Class Form1
         ListView1.ListViewItemSorter = New ListViewItemComparer(e.Column, ListView1.Sorting)
     End Sub
 
-#Region " Right Click? "
+#Region " Double Click "
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
         ' "/select," makes Explorer open the containing folder with this file selected.
         Process.Start("Explorer.exe", "/select," & ListView1.FocusedItem.Tag.ToString)
