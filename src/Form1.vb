@@ -258,7 +258,7 @@ Public Class Form1
                     'Recalculate the longest folder name length along the whole path
                     MaxSubFolderLength = CInt(GetLongestPathElement(DirInfo))
                 Else
-                    'When the current folder length is longer, use tehe current folder's name length
+                    'When the current folder length is longer, use the current folder's name length
                     If DirInfo.Name.Length > MaxSubFolderLength Then MaxSubFolderLength = DirInfo.Name.Length
                 End If
 
